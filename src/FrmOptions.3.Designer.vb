@@ -1,0 +1,4 @@
+Partial Class FrmOptions
+    Inherits System.Windows.Forms.Form
+
+End Class
