@@ -12,7 +12,7 @@ Imports Westwind.Utilities
 Public Class FrmMain
     Public Const EVENTLOGGER_SOURCE As String = "Syritec.ScanningStations"
     Public Const EVENTLOGGER_LOGNAME As String = "Syritec"
-    Public elog As EventLog          'Used for logging to the windows event viewer
+    Public elog As New EventLog(EVENTLOGGER_LOGNAME) With {.Source = EVENTLOGGER_SOURCE}          'Used for logging to the windows event viewer
 
     Protected mRFIDCtrl As LLRPControl                      'Our main RFID controller object
     Protected mRFIDCtrl_isConnected As Boolean
@@ -29,7 +29,7 @@ Public Class FrmMain
     Private mSystemPaused As Boolean                 'Variable used to determine if Pause system condition is true
 
     Private mUserIDs As List(Of String)
-    Private mAntennaUserIds As Dictionary(Of String, String)
+    Private mAntennaUserIds As New Dictionary(Of String, String)
     Private mOptionsOpen As Boolean
 
     Private mCoreClient As CoreClientControl
@@ -56,7 +56,7 @@ Public Class FrmMain
     Private mRunNum As String
 
     Private mFlashColorIndex As Integer
-    Private mFlashColors() As Color
+    Private mFlashColors() As Color = {Color.LimeGreen, Color.DodgerBlue}
     Private mPauseMessage As String
 
     Protected Overrides Sub OnLoad(e As EventArgs)
@@ -153,6 +153,7 @@ Public Class FrmMain
 
     Protected Overrides Sub OnFormClosing(e As System.Windows.Forms.FormClosingEventArgs)
         MyBase.OnFormClosing(e)
+        SaveWindowState()
 
         'Close the session and logout
         ShutdownCoreClient()
@@ -430,6 +431,7 @@ Public Class FrmMain
                 ' Only the rescan timeout is pushed to the existing tag manager. The scan-time
                 ' values given when it was built stay unchanged until the program restarts.
                 mTagMgr.Remove_TimeOut = (App.Configuration.RescanResetTmr) * 1000
+                If mCoreIsAuthenticated AndAlso mRFIDCtrl IsNot Nothing Then mRFIDCtrl.EnableRead(LLRPControl.CtrlEventId.EnableRead)
             End Using
 
 
@@ -579,7 +581,7 @@ Public Class FrmMain
 
                 tmrAudioAlarm.Enabled = True
 
-                If App.Configuration.G400AudioType = "Beep" Then
+                If App.Configuration.G400AudioType = "BEEP" Then
                     tmrAudioBeepInterval.Enabled = True
                 End If
             End If
@@ -822,7 +824,7 @@ Public Class FrmMain
 
             'Start LLRP
             mRFIDCtrl.Start()
-            If mCoreIsAuthenticated And mRFIDCtrl.IsConnected = True And lblCoreStatus.Text = "CONNECTED" Then
+            If mCoreIsAuthenticated And mRFIDCtrl.IsConnected = True And lblCoreStatus.Text = "Core: ONLINE" Then
                 mRFIDCtrl.EnableRead(LLRPControl.CtrlEventId.EnableRead)
             End If
 
@@ -902,7 +904,7 @@ Public Class FrmMain
                     lblReaderStatus.BackColor = Color.LimeGreen
                     lblReaderStatus.ForeColor = Color.Black
 
-                    If mCoreIsAuthenticated And mRFIDCtrl.IsConnected = True And lblCoreStatus.Text = "CONNECTED" Then
+                    If mCoreIsAuthenticated And mRFIDCtrl.IsConnected = True And lblCoreStatus.Text = "Core: ONLINE" Then
                         mRFIDCtrl.EnableRead(LLRPControl.CtrlEventId.EnableRead)
                     End If
                     'Set the proper screen color
@@ -1531,7 +1533,7 @@ Public Class FrmMain
 
             tmrAudioAlarm.Enabled = False
         End If
-        If App.Configuration.G400AudioType = "Beep" And Not App.Configuration.G400BeepTmr = 0 Then
+        If App.Configuration.G400AudioType = "BEEP" And Not App.Configuration.G400BeepTmr = 0 Then
             tmrAudioBeepInterval.Enabled = False
             mBeepToggle = False
         End If

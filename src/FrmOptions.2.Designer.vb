@@ -520,7 +520,7 @@ Partial Class FrmOptions
         '
         Me.cbFontSize.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cbFontSize.FormattingEnabled = True
-        Me.cbFontSize.Items.AddRange(New Object() {"Small", "Medium", "Large"})
+        Me.cbFontSize.Items.AddRange(New Object() {"Average", "Large", "Extra Large"})
         Me.cbFontSize.Location = New System.Drawing.Point(282, 166)
         Me.cbFontSize.Name = "cbFontSize"
         Me.cbFontSize.Size = New System.Drawing.Size(121, 32)

@@ -11,19 +11,19 @@ Partial Public Class FrmOptions
     ''' shown before focus moves so the user can see the field. Reordering the checks changes which
     ''' error appears first.
     ''' </summary>
-    Private Function ValidateData() As Boolean
+    Private Function ProcessOptionChanges() As Boolean
         'Add all controls to validate before closing
 
         If Not IsControlValid(txtCoreEndpointName) Then
             BigMessageBox.Show("Core endpoint name missing", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpConfig")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabGeneral")
             txtCoreEndpointName.Select()
             Return False
         End If
 
         If Not IsControlValid(txtStationName) Then
             BigMessageBox.Show("Station name missing", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpConfig")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabGeneral")
             txtStationName.Select()
             Return False
         End If
@@ -45,91 +45,91 @@ Partial Public Class FrmOptions
         End If
         If Not IsControlValid(txtAnt1RFIDPower) Then
             BigMessageBox.Show("Antenna 1 RFID Power not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt1RFIDPower.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt2RFIDPower) Then
             BigMessageBox.Show("Antenna 2 RFID Power not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt2RFIDPower.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt3RFIDPower) Then
             BigMessageBox.Show("Antenna 3 RFID Power not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt3RFIDPower.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt4RFIDPower) Then
             BigMessageBox.Show("Antenna 4 RFID Power not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt4RFIDPower.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt1RxSensitivity) Then
             BigMessageBox.Show("Antenna 1 RF Scanning Distance not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt1RxSensitivity.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt2RxSensitivity) Then
             BigMessageBox.Show("Antenna 2 RF Scanning Distance not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt2RxSensitivity.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt3RxSensitivity) Then
             BigMessageBox.Show("Antenna 3 RF Scanning Distance not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt3RxSensitivity.Select()
             Return False
         End If
         If Not IsControlValid(txtAnt4RxSensitivity) Then
             BigMessageBox.Show("Antenna 4 RF Scanning Distance not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtAnt4RxSensitivity.Select()
             Return False
         End If
         If Not IsControlValid(txtReaderIP) Then
             BigMessageBox.Show("Impinj Reader IP Address not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtReaderIP.Select()
             Return False
         End If
         If Not IsControlValid(txtUserId1) Then
             BigMessageBox.Show("Antenna 1 User ID not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtUserId1.Select()
             Return False
         End If
         If Not IsControlValid(txtUserId2) Then
             BigMessageBox.Show("Antenna 2 User ID not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtUserId2.Select()
             Return False
         End If
         If Not IsControlValid(txtUserId3) Then
             BigMessageBox.Show("Antenna 3 User ID not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtUserId3.Select()
             Return False
         End If
         If Not IsControlValid(txtUserId4) Then
             BigMessageBox.Show("Antenna 4 User ID not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpReaders")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabRFIDReader")
             txtUserId4.Select()
             Return False
         End If
         If Not IsControlValid(txtStackLightIP) Then
             BigMessageBox.Show("GE G400 IP address not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpInterface")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabStackLight")
             txtStackLightIP.Select()
             Return False
         End If
         If Not IsControlValid(txtAudioTmr) Then
             BigMessageBox.Show("Drone timer not setup", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-            tbcPanels.SelectedTab = tbcPanels.TabPages("tpInterface")
+            tbcPanels.SelectedTab = tbcPanels.TabPages("tabStackLight")
             txtAudioTmr.Select()
             Return False
         End If
@@ -141,7 +141,7 @@ Partial Public Class FrmOptions
     ''' Copies every field into App.Configuration and saves it. CInt and CDbl throw on empty or
     ''' non-numeric text, so the numeric fields must hold numbers before this runs.
     ''' </summary>
-    Private Sub BuildConfig()
+    Private Sub SaveConfig()
         App.Configuration.CoreEndPointName = txtCoreEndpointName.Text
         App.Configuration.StationName = txtStationName.Text
         App.Configuration.COMPort = txtCOMPort.Text
@@ -149,7 +149,7 @@ Partial Public Class FrmOptions
         App.Configuration.PauseSystemTimer = CInt(txtPauseSystemTimer.Text)
         App.Configuration.VerboseLoggingEnabled = cbEnableVerboseLogging.Checked
         App.Configuration.View_Font_Size = CStr(cbFontSize.SelectedItem)
-        App.Configuration.ConveyerType = If(btnConvAlways.Checked, "Always on", "Pause")
+        App.Configuration.ConveyerType = If(btnConvAlways.Checked, "ALWAYS", "Pause")
         App.Configuration.MsgToggle = chkMsgToggle.Checked
         App.Configuration.Ant1TxPower_dBm = CDbl(txtAnt1RFIDPower.Text)
         App.Configuration.Ant2TxPower_dBm = CDbl(txtAnt2RFIDPower.Text)
@@ -191,17 +191,17 @@ Partial Public Class FrmOptions
         App.Configuration.Write()
     End Sub
 
-    Private Function FindNamedControl(ctl As System.Windows.Forms.TableLayoutPanel, keyname As String) As Button
+    Private Function FindMenuButton(ctl As System.Windows.Forms.TableLayoutPanel, keyname As String) As Button
         If ctl Is Nothing Then Return Nothing
         ' TryCast gives Nothing when the matching control is not a Button, the same as when no
         ' control matches.
-        Return TryCast(FindNamedControlInternal(ctl, keyname), Button)
+        Return TryCast(FindControl(ctl, keyname), Button)
     End Function
     ''' <summary>
     ''' Searches the direct children first, then descends into each child in turn. It returns the
     ''' first control with a matching name, or Nothing if none matches.
     ''' </summary>
-    Private Function FindNamedControlInternal(ctl As Control, keyname As String) As Control
+    Private Function FindControl(ctl As Control, keyname As String) As Control
         For Each c As Control In ctl.Controls
             If c.Name = keyname Then
                 Return c
@@ -209,7 +209,7 @@ Partial Public Class FrmOptions
         Next
 
         For Each c As Control In ctl.Controls
-            Dim result As Control = FindNamedControlInternal(c, keyname)
+            Dim result As Control = FindControl(c, keyname)
             If result IsNot Nothing Then
                 Return result
             End If
@@ -217,14 +217,27 @@ Partial Public Class FrmOptions
 
         Return Nothing
     End Function
-    Private Function GetMenuIconName(t As TabPage) As String
-        Return "btn" & t.Name.Substring(3) '"tpAreaDefinitions" --> "btnAreaDefinitions"
+    Private Function GetMenuButtonName(t As TabPage) As String
+        Return "btn" & t.Name.Substring(3) '"tabAreaDefinitions" --> "btnAreaDefinitions"
     End Function
+    ''' <summary>
+    ''' True when the control's text keeps the rule the validator holds for it. For an invalid control
+    ''' the validator raises MovingFocusToControl, which shows the control's panel.
+    ''' </summary>
+    Private Function IsControlValid(ctrl As Control) As Boolean
+        Return mValidator.IsValid(ctrl)
+    End Function
+    ''' <summary>
+    ''' Shows the panel that belongs to the chosen menu button, with its title.
+    ''' </summary>
+    Private Sub GetHelp(item As Button)
+        ShowSelectedOption(item)
+    End Sub
     ''' <summary>
     ''' Every control in tlpMenu must be a Button, or the loop's cast throws. All buttons are reset
     ''' first, so at most one stays highlighted.
     ''' </summary>
-    Private Sub SelectedMenuButton(item As Button)
+    Private Sub SelectMenuButton(item As Button)
         For Each btn As Button In tlpMenu.Controls
             btn.BackColor = SystemColors.Control
         Next
@@ -306,7 +319,7 @@ Partial Public Class FrmOptions
 
     Private Sub btnRemoveUsr_Click(sender As Object, e As EventArgs) Handles btnRemoveUsr.Click
         If ListUsrIDs.SelectedItem IsNot Nothing Then
-            ' Removal only changes the list. The stored IDs change when BuildConfig runs.
+            ' Removal only changes the list. The stored IDs change when SaveConfig runs.
             ListUsrIDs.Items.RemoveAt(ListUsrIDs.SelectedIndex)
         Else
             BigMessageBox.Show("No user id selected.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
@@ -327,7 +340,7 @@ Partial Public Class FrmOptions
         If IDExists Then
             BigMessageBox.Show("Employee ID already exists in the list.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
         Else
-            ' New entries go to the end, and BuildConfig saves them in list order.
+            ' New entries go to the end, and SaveConfig saves them in list order.
             ListUsrIDs.Items.Add(tmpUserID)
         End If
     End Sub

@@ -171,8 +171,8 @@ Partial Public Class FrmOptions
 
     Private Sub ShowSelectedOption(c As Button)
         If c IsNot Nothing Then
-            ' The page name comes from the button name, e.g. btnGeneral gives tpGeneral.
-            Dim p As TabPage = TryCast(FindControl(Me.tbcPanels, "tp" & c.Name.Substring(3)), TabPage)
+            ' The page name comes from the button name, e.g. btnGeneral gives tabGeneral.
+            Dim p As TabPage = TryCast(FindControl(Me.tbcPanels, "tab" & c.Name.Substring(3)), TabPage)
             ShowSelectedOption(p, c)
         End If
     End Sub

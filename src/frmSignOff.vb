@@ -86,6 +86,21 @@ Public Class FrmSignOff
         Return BitConverter.ToString(ba).Replace("-", "")
     End Function
 #End Region
+    ''' <summary>
+    ''' Opens the RC522 bracelet reader on the configured COM port. A port that can't be opened is logged
+    ''' and the dialog still shows, so it can be cancelled.
+    ''' </summary>
+    Public Sub New(ByVal passType As String)
+        InitializeComponent()
+        Me.passType = passType
+        RC522 = New SerialPort(App.Configuration.COMPort)
+        AddHandler RC522.DataReceived, AddressOf sp_DataReceivedEventHandler
+        Try
+            RC522.Open()
+        Catch ex As Exception
+            AppLogger.LogMsg(LogLevel.Error, "FrmSignOff - cannot open the bracelet reader on " & App.Configuration.COMPort, ex)
+        End Try
+    End Sub
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         MyBase.OnLoad(e)
     End Sub
