@@ -93,7 +93,8 @@ Namespace RenleTro.Logger
             Dim text As String = String.Join(" ", parts.Select(Function(p) If(p Is Nothing, "", p.ToString())))
             Dim targets As LoggerBase()
             SyncLock mLoggers
-                targets = mLoggers.Where(Function(l) always OrElse level >= l.Level).ToArray()
+                ' One line a message for each kind of logger, however many of its levels let it through.
+                targets = mLoggers.Where(Function(l) always OrElse level >= l.Level).GroupBy(Function(l) l.GetType()).Select(Function(g) g.First()).ToArray()
             End SyncLock
             For Each l In targets
                 Try

@@ -83,13 +83,22 @@ Friend Class LoopbackPeer
     Private mClient As TcpClient
     Private mWriter As StreamWriter
     Public ReadOnly Lines As New List(Of String)
-    Private ReadOnly mFirstLine As String
+    Private mGreeting As String
 
-    ''' <param name="firstLine">Sent as soon as a peer connects (the reader's activation key).</param>
-    Public Sub New(Optional firstLine As String = Nothing)
-        mFirstLine = firstLine
+    Public Sub New()
         mListener.Start()
         mListener.BeginAcceptTcpClient(AddressOf Accepted, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The first line each peer gets, sent now to a peer already connected (the reader's activation key,
+    ''' given once the window is up: under Mono, events raised while the window loads are not marshalled).
+    ''' </summary>
+    Public Sub Greet(line As String)
+        SyncLock Lines
+            mGreeting = line
+            If mWriter IsNot Nothing AndAlso line IsNot Nothing Then mWriter.WriteLine(line)
+        End SyncLock
     End Sub
 
     Public ReadOnly Property Port As Integer
@@ -109,10 +118,12 @@ Friend Class LoopbackPeer
     Private Sub Accepted(result As IAsyncResult)
         Try
             Dim client As TcpClient = mListener.EndAcceptTcpClient(result)
-            mClient = client
-            mWriter = New StreamWriter(client.GetStream()) With {.AutoFlush = True}
-            _Connections += 1
-            If mFirstLine IsNot Nothing Then mWriter.WriteLine(mFirstLine)
+            SyncLock Lines
+                mClient = client
+                mWriter = New StreamWriter(client.GetStream()) With {.AutoFlush = True}
+                _Connections += 1
+                If mGreeting IsNot Nothing Then mWriter.WriteLine(mGreeting)
+            End SyncLock
             mListener.BeginAcceptTcpClient(AddressOf Accepted, Nothing)
             Dim reader As New StreamReader(client.GetStream())
             Dim line As String = reader.ReadLine()
@@ -150,7 +161,7 @@ End Class
 
 ''' <summary>
 ''' The station as an operator starts it, against a reader peer, an I/O box listener and a Core data
-''' file of the test's. Closing it runs the program's own exit.
+''' file of the test's. setup runs before the window opens. Closing it runs the program's own exit.
 ''' </summary>
 Friend Class Station
     Implements IDisposable
@@ -168,17 +179,18 @@ Friend Class Station
         Return "56" & label.ToString("D30")
     End Function
 
-    Public Sub New(Optional readerKey As String = Key, Optional setup As Action = Nothing)
-        Reader = New LoopbackPeer(readerKey)
+    Public Sub New(Optional readerKey As String = Key, Optional setup As Action(Of FrmMain) = Nothing)
+        Reader = New LoopbackPeer()
         File.WriteAllLines(CoreFile, {"station," & Key,
                                       "run,R1,1001,MAT-A,TRUCK-7,DROP-2,LP1",
                                       "run,R1,1002,MAT-B,TRUCK-7,DROP-2,LP1",
                                       "run,R2,2001,MAT-C,TRUCK-9,DROP-4,LP2"})
         Configure(Reader.Address, Box.Port, CoreFile)
-        If setup IsNot Nothing Then setup()
         Dialogs.SignOffId = OperatorId
         Form = New FrmMain()
+        If setup IsNot Nothing Then setup(Form)
         Form.Show()
+        Reader.Greet(readerKey)
     End Sub
 
     ''' <summary>Puts every setting the station reads at a known value.</summary>
@@ -222,6 +234,12 @@ Friend Class Station
 
     Public Function Rows() As List(Of DataGridViewRow)
         Return Form.dgvRunItems.Rows.Cast(Of DataGridViewRow)().ToList()
+    End Function
+
+    ''' <summary>Waits until the I/O box has been sent the output in that state, after the first skip packets.</summary>
+    Public Function Sent(output As Integer, state As String, Optional skip As Integer = 0) As Boolean
+        Dim packet As String = "<Output>" & output & "</Output><State>" & state & "</State>"
+        Return WaitFor(Function() Box.Received().Skip(skip).Any(Function(l) l.Contains(packet)), 5)
     End Function
 
     Public Function Paused() As Boolean
