@@ -309,7 +309,7 @@ Public Class FrmMain
                 ' conveyers were already set off in OnLoad.
                 If App.Configuration.ConveyerType <> "FreeFlow" Then
                     System.Threading.Thread.Sleep(2500)
-                    mG400_IOCtrl.SetConveyer(False)
+                    If mG400_IOCtrl IsNot Nothing Then mG400_IOCtrl.SetConveyer(False)
                 End If
             End If
 

@@ -187,8 +187,8 @@ Namespace RenleTro
                     If _ActivationKey Is Nothing OrElse mStop Then Return
                     _ActivationKey = _ActivationKey.Trim()
                     mConnected = True
-                    RaiseEvent ConnectionStatusChanged(True)
                     RaiseEvent StatusChange(Me, CtrlState.Idle)
+                    RaiseEvent ConnectionStatusChanged(True)
 
                     Dim line As String = reader.ReadLine()
                     While line IsNot Nothing AndAlso Not mStop

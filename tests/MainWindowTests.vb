@@ -71,8 +71,8 @@ Public Class MainWindowTests
             Assert.Contains("Reader Disconnect", s.Dialogs.Messages)
             Assert.True(WaitFor(Function() s.Reader.Connections >= 2, 15))
             s.Reader.Greet(Station.Key)
+            Assert.True(WaitFor(Function() s.Form.lblReaderStatus.Text = "Reader: ONLINE", 15))
             Assert.True(s.Online())
-            Assert.Equal("Reader: ONLINE", s.Form.lblReaderStatus.Text)
         End Using
     End Sub
 
