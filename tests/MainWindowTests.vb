@@ -206,4 +206,110 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Pause_LightsRed_SoundsTheDrone_UntilItsTimer_AndIsSaved()
+        Using s As New Station(setup:=Sub(f) App.Configuration.G400BeepTmr = 1)
+            Assert.True(s.Online())
+            Dim before As Integer = s.Box.Received().Count
+            s.Read(1, Station.VTag(1001))
+            Assert.True(s.Paused())
+            Assert.True(s.Sent(2, "On", before))
+            Assert.True(s.Sent(3, "On", before))
+            Assert.True(s.Form.btnActivateFunc.Enabled)
+            Assert.True(App.Configuration.PauseSystem)
+            Assert.False(s.Form.tmrAudioBeepInterval.Enabled)
+            Dim sounding As Integer = s.Box.Received().Count
+            Assert.True(s.Sent(3, "Off", sounding))
+            Assert.False(s.Form.tmrAudioAlarm.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Pause_InBeepMode_Beeps()
+        Using s As New Station(setup:=Sub(f) App.Configuration.G400AudioType = "BEEP")
+            Assert.True(s.Online())
+            s.Read(1, Station.VTag(1001))
+            Assert.True(s.Paused())
+            Assert.True(s.Form.tmrAudioBeepInterval.Enabled)
+            Assert.Equal(10000, s.Form.tmrAudioAlarm.Interval)
+            Dim before As Integer = s.Box.Received().Count
+            Assert.True(s.Sent(3, "Off", before))
+            Assert.True(s.Sent(3, "On", s.Box.Received().Count))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ActivateTrigger_AfterSignOff_ClearsThePause()
+        Using s As New Station()
+            Assert.True(s.Online())
+            s.Read(1, Station.VTag(1001))
+            Assert.True(s.Paused())
+            Dim before As Integer = s.Box.Received().Count
+            s.Form.btnActivateFunc.PerformClick()
+            For Each output In {3, 1, 2, 0, 4}
+                Assert.True(s.Sent(output, "Off", before))
+            Next
+            Assert.False(s.Form.btnActivateFunc.Enabled)
+            Assert.False(App.Configuration.PauseSystem)
+            Assert.Equal("NO RUN NUM ENTERED", s.Form.lblRdrState.Text)
+
+            s.StartRun("R1")
+            s.Read(1, Station.VTag(1002))
+            Assert.True(WaitFor(Function() s.Rows().Any(Function(r) r.DefaultCellStyle.BackColor = Color.LightGreen)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Options_ChangesAreAppliedByTheMainWindow()
+        Using s As New Station()
+            Assert.True(s.Online())
+            s.Dialogs.Password = "secret"
+            s.Dialogs.OnOptions = Sub(f)
+                                      f.cbFontSize.SelectedItem = "Extra Large"
+                                      f.txtUserId1.Text = "Gate"
+                                      f.txtCoreEndpointName.Text = "Elsewhere"
+                                      f.btnOK.PerformClick()
+                                  End Sub
+            s.Form.mnuOptions.PerformClick()
+            Assert.Equal(22, s.Form.dgvRunItems.DefaultCellStyle.Font.Size)
+            Assert.Equal("Gate", s.Field(Of Dictionary(Of String, String))("mAntennaUserIds")("1"))
+            Assert.Equal("Core: NOT CONNECTED", s.Form.lblCoreStatus.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Exit_ShutsDownCoreReaderAndBox_AndSavesTheWindow()
+        Using s As New Station()
+            Assert.True(s.Online())
+            Dim core = s.Field(Of RenleTro.CabineTrack.Syritec.Core.CoreClientControl)("mCoreClient")
+            Dim reader = s.Field(Of RenleTro.LLRPControl)("mRFIDCtrl")
+            s.Form.mnuExit.PerformClick()
+            Assert.True(s.Form.IsDisposed)
+            Assert.False(core.IsRunning)
+            Assert.False(reader.IsRunning)
+            Assert.True(s.Sent(3, "Off"))
+            Assert.Equal(s.Form.Bounds.Size, App.Configuration.Bounds.Size)
+            Assert.True((Date.Now - App.Configuration.Previous_Time_Interval).TotalMinutes < 1)
+            Assert.Contains("<Previous_Time_Interval>" & App.Configuration.Previous_Time_Interval.ToString("yyyy-MM-ddTHH:mm:ss"),
+                            File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "StationSettings.xml")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Grid_AndItsScrollBar_FollowEachOther()
+        Using s As New Station()
+            Assert.True(s.Online())
+            s.StartRun("R1")
+            For label = 3001 To 3030
+                s.Read(1, Station.VTag(label))
+            Next
+            Assert.True(WaitFor(Function() s.Rows().Count = 30))
+            Dim scroll = Sub(c As Control, e As ScrollEventArgs) c.GetType().GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+            scroll(s.Form.dgvRunItems, New ScrollEventArgs(ScrollEventType.ThumbPosition, 0, 12, ScrollOrientation.VerticalScroll))
+            Assert.Equal(12, s.Form.dgvScrollBar.Value)
+            scroll(s.Form.dgvScrollBar, New ScrollEventArgs(ScrollEventType.ThumbPosition, 5))
+            Assert.Equal(5, s.Form.dgvRunItems.FirstDisplayedScrollingRowIndex)
+        End Using
+    End Sub
+
 End Class
