@@ -1,3 +1,5 @@
+Imports RenleTro.Logger
+
 ''' <summary>
 ''' The options dialog as FrmMain creates it, shown without a modal loop so the test drives it;
 ''' the dialog answerer closes its message boxes and keeps their texts.
@@ -137,6 +139,20 @@ Public Class OptionsTests
         Assert.Equal(hash, Saved().InstalledResourceCode)
         Assert.Equal(2, mDialogs.Messages.Count)
         Assert.Equal("", mForm.txtCurrentPassword.Text)
+    End Sub
+
+    <Fact>
+    Public Sub VerboseLogging_SetsTheFileLogLevelAtOnce()
+        Dim marker As String = Guid.NewGuid().ToString()
+        mForm.cbEnableVerboseLogging.Checked = True
+        AppLogger.LogMsg(LogLevel.Debug, marker, "verbose")
+        mForm.cbEnableVerboseLogging.Checked = False
+        AppLogger.LogMsg(LogLevel.Debug, marker, "quiet")
+        AppLogger.LogMsg(LogLevel.Info, marker, "info")
+        Dim written As String = IO.File.ReadAllText(FileLogger.LogFile)
+        Assert.Contains(marker & " verbose", written)
+        Assert.DoesNotContain(marker & " quiet", written)
+        Assert.Contains(marker & " info", written)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
