@@ -99,7 +99,7 @@ Namespace RenleTro
         Private ReadOnly mAntennaEnabled As New Dictionary(Of Integer, Boolean)
 
         Public ReadOnly Property ActivationKey As String
-        Public ReadOnly Property Mode As New RFIDMode
+        Private ReadOnly mMode As New RFIDMode
 
         Public Sub New(address As String)
             Dim parts() As String = If(address, "").Split(":"c)
@@ -121,9 +121,9 @@ Namespace RenleTro
         End Property
 
         Public Sub SetRFIDConfig(readerMode As RFIDMode.RFIDModeIdentifier, session As RFIDMode.RFIDSession, searchMode As RFIDMode.RFIDSearchMode)
-            Mode.ReaderMode = readerMode
-            Mode.Session = session
-            Mode.SearchMode = searchMode
+            mMode.ReaderMode = readerMode
+            mMode.Session = session
+            mMode.SearchMode = searchMode
         End Sub
 
         Public Sub ClearAntennaConfiguration()
