@@ -140,6 +140,7 @@ Namespace RenleTro
 
         Public Sub Start()
             mStop = False
+            RaiseEvent StatusChange(Me, CtrlState.Initializing)
             mThread = New Thread(AddressOf Run) With {.IsBackground = True, .Name = "LLRPControl"}
             mThread.Start()
         End Sub

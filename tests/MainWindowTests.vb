@@ -61,7 +61,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Reader_Lost_Bypasses_AndTheRebuiltControllerReadsAgain()
+    Public Sub Reader_Lost_Bypasses_ReportsAReaderThatDoesNotComeBack_AndTheRebuiltControllerReadsAgain()
         Using s As New Station()
             Assert.True(s.Online())
             s.Reader.Greet(Nothing)   ' the rebuilt controller's connection gets no answer yet
@@ -70,6 +70,9 @@ Public Class MainWindowTests
             Assert.Equal("Reader: NOT CONNECTED", s.Form.lblReaderStatus.Text)
             Assert.Contains("Reader Disconnect", s.Dialogs.Messages)
             Assert.True(WaitFor(Function() s.Reader.Connections >= 2, 15))
+            s.Form.tmrReaderStartupExpire.Interval = 300   ' the 15 s check, shortened
+            Assert.True(WaitFor(Function() s.Dialogs.Messages.Contains("Reader cannot be accessed. Check the physical connection of the reader.")))
+            Assert.Equal("SYSTEM PAUSED", s.Form.lblRdrState.Text)
             s.Reader.Greet(Station.Key)
             Assert.True(WaitFor(Function() s.Form.lblReaderStatus.Text = "Reader: ONLINE", 15))
             Assert.True(s.Online())
