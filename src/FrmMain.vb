@@ -1082,12 +1082,11 @@ Public Class FrmMain
 
                                 StepLogger = 4
 
-                                'Add the tag to the display
-                                dgvRunItems.Rows.Insert(0, New Object() {tempTagCopy.SeqId, tempTagCopy.TagType})
-                                dgvScrollBar.Maximum = dgvRunItems.RowCount + 3
-
                                 'Ensures system is ready to start a new run
                                 If mRunNum = "" Then
+                                    'Add the tag to the display
+                                    dgvRunItems.Rows.Insert(0, New Object() {tempTagCopy.SeqId, tempTagCopy.TagType})
+                                    dgvScrollBar.Maximum = dgvRunItems.RowCount + 3
                                     SetSTMToBypass("You Must Start a New Run")
                                 Else
                                     Dim allRowsTagged As Boolean = True

@@ -16,7 +16,8 @@ Public Class MainWindowTests
             Dim before As Integer = s.Box.Received().Count
             s.Read(1, Station.VTag(1001))
             Assert.True(WaitFor(Function() s.Rows().Any(Function(r) r.DefaultCellStyle.BackColor = Color.LightGreen)))
-            Assert.Equal("1 / 1 Tags", s.Form.lblCount.Text)
+            Assert.Equal("1 / 2 Tags", s.Form.lblCount.Text)
+            Assert.Equal({"1001", "1002"}, s.Rows().Select(Function(r) CStr(r.Cells(0).Value)).OrderBy(Function(l) l))
             Assert.True(s.Sent(0, "On", before))
             Assert.Empty(s.Dialogs.Messages)
         End Using
@@ -104,12 +105,12 @@ Public Class MainWindowTests
             Assert.Equal("NO RUN NUM ENTERED", s.Form.lblRdrState.Text)
 
             s.StartRun("R1")
-            s.Read(1, Station.VTag(2001))   ' not of R1: its row stays unfinished
-            Assert.True(WaitFor(Function() s.Rows().Count = 1))
+            s.Read(1, Station.VTag(1001))   ' 1002 of R1 stays unfinished
+            Assert.True(WaitFor(Function() s.Rows().Count = 2))
             s.Dialogs.MessageAnswer = DialogResult.No
             s.StartRun("R2")
             Assert.Contains(s.Dialogs.Messages, Function(m) m.StartsWith("The previous run is not empty!"))
-            Assert.Equal(1, s.Rows().Count)
+            Assert.Equal(2, s.Rows().Count)
             Assert.Equal("Scanning for Run Num :  R1", s.Form.lblRdrState.Text)
         End Using
     End Sub
@@ -181,9 +182,9 @@ Public Class MainWindowTests
             s.StartRun("R1")
             s.Read(4, Station.VTag(1001))
             s.Read(1, Station.VTag(1002))
-            Assert.True(WaitFor(Function() s.Rows().Count = 1))
+            Assert.True(WaitFor(Function() s.Rows().Any(Function(r) r.DefaultCellStyle.BackColor = Color.LightGreen)))
             Pump(0.3)
-            Assert.Equal("1002", CStr(s.Rows()(0).Cells(0).Value))
+            Assert.Equal("1002", CStr(s.Rows().Single(Function(r) r.DefaultCellStyle.BackColor = Color.LightGreen).Cells(0).Value))
         End Using
     End Sub
 
@@ -300,12 +301,11 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Grid_AndItsScrollBar_FollowEachOther()
-        Using s As New Station()
+        Using s As New Station(setup:=Sub(f) File.AppendAllLines(App.Configuration.CoreEndPointName,
+                                                                 Enumerable.Range(3001, 30).Select(Function(l) "run,R3," & l & ",M,T,D,LP")))
             Assert.True(s.Online())
-            s.StartRun("R1")
-            For label = 3001 To 3030
-                s.Read(1, Station.VTag(label))
-            Next
+            s.StartRun("R3")
+            s.Read(1, Station.VTag(3001))
             Assert.True(WaitFor(Function() s.Rows().Count = 30))
             Dim scroll = Sub(c As Control, e As ScrollEventArgs) c.GetType().GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
             scroll(s.Form.dgvRunItems, New ScrollEventArgs(ScrollEventType.ThumbPosition, 0, 12, ScrollOrientation.VerticalScroll))
