@@ -182,6 +182,9 @@ Public Class FrmMain
         ' Opening the menu drops a controller that is not both connected and running.
         ' CloseBtnMenu builds a new one when the menu closes.
         If Not mRFIDCtrl.IsConnected Or Not mRFIDCtrl.IsRunning Then
+            RemoveHandler mRFIDCtrl.ConnectionStatusChanged, AddressOf LLRPControl_ConnectionStatusChanged
+            RemoveHandler mRFIDCtrl.StatusChange, AddressOf llrpCtrl_StatusChange
+            RemoveHandler mRFIDCtrl.TagsObserved, AddressOf llrpCtrl_TagsObserved
             mRFIDCtrl.Shutdown()
             mRFIDCtrl = Nothing
         End If
