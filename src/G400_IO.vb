@@ -83,7 +83,7 @@ Public Class G400_IO
         SendPacket("OutputChange", 1, c.XmlSerialize())
     End Sub
     Public Sub Flash_Off(ByVal LED As Integer, ByVal OnTime As Integer, ByVal OffTime As Integer, Optional ByVal Count As Integer = -1)
-        Dim x As New OutputChange(LED, LEDStates.BlinkOn, 300, 300, 3)
+        Dim x As New OutputChange(LED, LEDStates.BlinkOn, OnTime, OffTime, Count)
         SendPacket("OutputChange", 1, x.XmlSerialize())
     End Sub
 

@@ -33,6 +33,7 @@ Public Class IOBoxTests
             expect(Sub() io.LED_Faulted(), {"2 On 0 0 0", "1 Off 0 0 0", "0 Off 0 0 0"})
             expect(Sub() io.LED_Off(), {"1 Off 0 0 0", "2 Off 0 0 0", "0 Off 0 0 0"})
             expect(Sub() io.Blink(3, 200, 100), {"3 BlinkOff 200 100 -1"})
+            expect(Sub() io.Flash_Off(1, 250, 150, 2), {"1 BlinkOn 250 150 2"})
             expect(Sub() io.LED_OnOff(0, "on"), {"0 On 0 0 0"})
             expect(Sub() io.LED_OnOff(0, "blink"), {"0 Off 0 0 0"})
             io.Shutdown()
