@@ -20,8 +20,8 @@ Public Class FrmSignOff
 #Region "RC522 RFID Stuff With Serial Port"
     Dim RC522 As SerialPort
     ''' <summary>
-    ''' Set when a read starts and cleared only after an ID has been checked, so DataReceived events
-    ''' in between are ignored.
+    ''' Set when a read starts and cleared once an ID has been checked or the read gave none, so
+    ''' DataReceived events in between are ignored.
     ''' </summary>
     Dim goFaster As Boolean = False
     Private Sub sp_DataReceivedEventHandler(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
@@ -74,11 +74,15 @@ Public Class FrmSignOff
                         End While
                         'Set the text box to the current reading from the reader.
                         txtID.Text = Regex.Replace(block, "[^0-9]", "")
+                        ' A reading with no digits starts no check, so the next scan is let in here.
+                        If txtID.Text = "" Then goFaster = False
 
                     End If
 
                 End If
             Catch ex As Exception
+                AppLogger.LogMsg(LogLevel.Error, "FrmSignOff - bracelet read failed", ex)
+                goFaster = False
             End Try
         End If
     End Sub
@@ -162,6 +166,7 @@ Public Class FrmSignOff
         Catch ex As Exception
             BigMessageBox.Show("There was an error in the user ID block! Please contact your system administrator!", "Incorrect user Bracelet!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
             txtID.Text = ""
+            goFaster = False
             AppLogger.LogMsg(LogLevel.developer, "KEEP AN EYE ON THIS!", ex)
         End Try
     End Sub
