@@ -1,4 +1,0 @@
-Partial Class FrmOptions
-    Inherits System.Windows.Forms.Form
-
-End Class
