@@ -1,4 +1,3 @@
-Imports RenleTro.Utilities
 Imports RenleTro.Windows.Forms
 
 Partial Public Class FrmOptions

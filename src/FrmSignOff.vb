@@ -1,9 +1,6 @@
 Imports RenleTro.Windows.Forms
 Imports System.Text.RegularExpressions
 Imports RenleTro.CabineTrack.Syritec.Core
-Imports ActionResult = RenleTro.ActionResult
-Imports RenleTro.DoorSpecification
-Imports RenleTro.CabineTrack.ProRes.Core
 Imports RenleTro.Logger
 Imports System.IO.Ports
 Imports System.Threading
