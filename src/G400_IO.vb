@@ -22,57 +22,57 @@ Public Class G400_IO
 
     End Sub
     Public Sub LED_Off()
-        Dim g As New OutputChange(1, False)
-        SendPacket("OutputChange", 1, g.XmlSerialize())
-        Dim a As New OutputChange(2, False)
-        SendPacket("OutputChange", 1, a.XmlSerialize())
-        Dim r As New OutputChange(0, False)
-        SendPacket("OutputChange", 1, r.XmlSerialize())
+        Dim amber As New OutputChange(1, False)
+        SendPacket("OutputChange", 1, amber.XmlSerialize())
+        Dim red As New OutputChange(2, False)
+        SendPacket("OutputChange", 1, red.XmlSerialize())
+        Dim green As New OutputChange(0, False)
+        SendPacket("OutputChange", 1, green.XmlSerialize())
     End Sub
     Public Sub LED_Startup()
         ' Blinks output 2, the red lamp per SetSLRed, 500 ms on and 500 ms off, five times, and
         ' turns outputs 0 and 1 off.
-        Dim r As New OutputChange(2, LEDStates.BlinkOff, 500, 500, 5)
-        SendPacket("OutputChange", 1, r.XmlSerialize())
-        Dim g As New OutputChange(1, False)
-        SendPacket("OutputChange", 1, g.XmlSerialize())
-        Dim a As New OutputChange(0, False)
-        SendPacket("OutputChange", 1, a.XmlSerialize())
+        Dim red As New OutputChange(2, LEDStates.BlinkOff, 500, 500, 5)
+        SendPacket("OutputChange", 1, red.XmlSerialize())
+        Dim amber As New OutputChange(1, False)
+        SendPacket("OutputChange", 1, amber.XmlSerialize())
+        Dim green As New OutputChange(0, False)
+        SendPacket("OutputChange", 1, green.XmlSerialize())
     End Sub
     Public Sub LED_Idle()
-        Dim r As New OutputChange(2, False)
-        SendPacket("OutputChange", 1, r.XmlSerialize())
+        Dim red As New OutputChange(2, False)
+        SendPacket("OutputChange", 1, red.XmlSerialize())
         ' Blinks output 1, amber per SetSLAmber, five times, with outputs 0 and 2 off.
-        Dim g As New OutputChange(1, LEDStates.BlinkOff, 500, 500, 5)
-        SendPacket("OutputChange", 1, g.XmlSerialize())
-        Dim a As New OutputChange(0, False)
-        SendPacket("OutputChange", 1, a.XmlSerialize())
+        Dim amber As New OutputChange(1, LEDStates.BlinkOff, 500, 500, 5)
+        SendPacket("OutputChange", 1, amber.XmlSerialize())
+        Dim green As New OutputChange(0, False)
+        SendPacket("OutputChange", 1, green.XmlSerialize())
     End Sub
     Public Sub LED_Running()
-        Dim r As New OutputChange(2, False)
-        SendPacket("OutputChange", 1, r.XmlSerialize())
-        Dim g As New OutputChange(1, False)
-        SendPacket("OutputChange", 1, g.XmlSerialize())
+        Dim red As New OutputChange(2, False)
+        SendPacket("OutputChange", 1, red.XmlSerialize())
+        Dim amber As New OutputChange(1, False)
+        SendPacket("OutputChange", 1, amber.XmlSerialize())
         ' Only output 0, green, stays on.
-        Dim a As New OutputChange(0, True)
-        SendPacket("OutputChange", 1, a.XmlSerialize())
+        Dim green As New OutputChange(0, True)
+        SendPacket("OutputChange", 1, green.XmlSerialize())
     End Sub
     Public Sub LED_Faulted()
         ' Only output 2, red, stays on.
-        Dim g As New OutputChange(2, True)
-        SendPacket("OutputChange", 1, g.XmlSerialize())
-        Dim r As New OutputChange(1, False)
-        SendPacket("OutputChange", 1, r.XmlSerialize())
-        Dim a As New OutputChange(0, False)
-        SendPacket("OutputChange", 1, a.XmlSerialize())
+        Dim red As New OutputChange(2, True)
+        SendPacket("OutputChange", 1, red.XmlSerialize())
+        Dim amber As New OutputChange(1, False)
+        SendPacket("OutputChange", 1, amber.XmlSerialize())
+        Dim green As New OutputChange(0, False)
+        SendPacket("OutputChange", 1, green.XmlSerialize())
     End Sub
     Public Sub Blink(ByVal Idx As Integer, ByVal OnTime As Integer, ByVal OffTime As Integer, Optional ByVal Count As Integer = -1)
         ' Count defaults to -1 and is passed through unchanged.
-        Dim g As New OutputChange(Idx, LEDStates.BlinkOff, OnTime, OffTime, Count)
-        SendPacket("OutputChange", 1, g.XmlSerialize())
+        Dim x As New OutputChange(Idx, LEDStates.BlinkOff, OnTime, OffTime, Count)
+        SendPacket("OutputChange", 1, x.XmlSerialize())
     End Sub
     Public Sub LED_OnOff(ByVal LED As Integer, ByVal State As String)
-        Dim c As New OutputChange(LED, 0)
+        Dim c As OutputChange
         ' Any State other than "ON", in any case, turns the output off. State must not be Nothing,
         ' or ToUpper throws.
         If State.ToUpper = "ON" Then
