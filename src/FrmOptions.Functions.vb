@@ -295,7 +295,7 @@ Partial Public Class FrmOptions
         Dim IDExists As Boolean = False
         ' The duplicate check compares the whole entry, suffix included, so "123" and "123/S"
         ' count as different IDs and can both be in the list.
-        Dim tmpUserID As Object = txtUsrID.Text & If(chkSupervisor.Checked, "/S", "")
+        Dim tmpUserID As String = txtUsrID.Text & If(chkSupervisor.Checked, "/S", "")
 
         ' Without a selection the button does nothing and shows no message.
         If ListUsrIDs.SelectedItem IsNot Nothing Then
@@ -327,7 +327,7 @@ Partial Public Class FrmOptions
 
     Private Sub btnAddUser_Click(sender As Object, e As EventArgs) Handles btnAddUser.Click
         Dim IDExists As Boolean = False
-        Dim tmpUserID As Object = txtUsrID.Text & If(chkSupervisor.Checked, "/S", "")
+        Dim tmpUserID As String = txtUsrID.Text & If(chkSupervisor.Checked, "/S", "")
         ' Same whole-string duplicate rule as btnSaveUsr_Click.
         For Each item In ListUsrIDs.Items
             If CStr(item) = tmpUserID Then

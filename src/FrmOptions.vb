@@ -12,7 +12,7 @@ Partial Public Class FrmOptions
         ' This call is required by the designer.
         InitializeComponent()
 
-        iscurrentlyvieweing = ViewOnly
+        mViewOnly = ViewOnly
 
         Me.mLLRPCtrl = mRFIDCtrl
         ' Add any initialization after the InitializeComponent() call.
@@ -27,7 +27,7 @@ Partial Public Class FrmOptions
         ' Only the tab pages are disabled, so the menu buttons still switch panels and a view-only
         ' user can browse every setting.
         For Each c As Control In tbcPanels.TabPages
-            c.Enabled = Not iscurrentlyvieweing
+            c.Enabled = Not mViewOnly
         Next
 
         ' Reset so the first ShowSelectedOption call is not skipped for already matching the
@@ -76,10 +76,10 @@ Partial Public Class FrmOptions
         mValidator.AddDouble(txtAnt4RFIDPower, App.Configuration.Ant4TxPower_dBm, 10, 32, 5, False, False)
 
         ' Receive sensitivity is limited to -80 to -30 dBm.
-        mValidator.AddDouble(txtAnt1RxSensitivity, CDbl(App.Configuration.Ant1RxSens_dBm), -80, -30, 5, False, False)
-        mValidator.AddDouble(txtAnt2RxSensitivity, CDbl(App.Configuration.Ant2RxSens_dBm), -80, -30, 5, False, False)
-        mValidator.AddDouble(txtAnt3RxSensitivity, CDbl(App.Configuration.Ant3RxSens_dBm), -80, -30, 5, False, False)
-        mValidator.AddDouble(txtAnt4RxSensitivity, CDbl(App.Configuration.Ant4RxSens_dBm), -80, -30, 5, False, False)
+        mValidator.AddDouble(txtAnt1RxSensitivity, App.Configuration.Ant1RxSens_dBm, -80, -30, 5, False, False)
+        mValidator.AddDouble(txtAnt2RxSensitivity, App.Configuration.Ant2RxSens_dBm, -80, -30, 5, False, False)
+        mValidator.AddDouble(txtAnt3RxSensitivity, App.Configuration.Ant3RxSens_dBm, -80, -30, 5, False, False)
+        mValidator.AddDouble(txtAnt4RxSensitivity, App.Configuration.Ant4RxSens_dBm, -80, -30, 5, False, False)
 
 
         mValidator.AddNotBlank(txtUserId1, App.Configuration.Ant1UserId)
@@ -138,8 +138,7 @@ Partial Public Class FrmOptions
     End Sub
 
     Private Sub btnMenu_Click(sender As Object, e As EventArgs) Handles btnGeneral.Click, btnSecurity.Click, btnRFIDReader.Click, btnStackLight.Click
-        Dim pnl As Button = TryCast(sender, Button)
-        SelectMenuButton(pnl)
+        SelectMenuButton(TryCast(sender, Button))
 
     End Sub
     ''' <summary>
@@ -178,7 +177,7 @@ Partial Public Class FrmOptions
     End Sub
     Private mCurrentPanel As TabPage = Nothing
     Private mLLRPCtrl As LLRPControl = Nothing
-    Private iscurrentlyvieweing As Boolean = False
+    Private mViewOnly As Boolean = False
     Private mKeyboardButton As New RenleTro.OnScreenKeyboardButton()
     Private mValidator As FormValidator
     Private Sub ShowSelectedOption(c As TabPage, b As Button)
