@@ -451,7 +451,7 @@ Public Class FrmMain
         Me.Close()
     End Sub
 
-    Private Sub SetLCOBtn_Click(sender As Object, e As EventArgs) Handles mnuRedDot.Click
+    Private Sub RedDot_Click(sender As Object, e As EventArgs) Handles mnuRedDot.Click
         If App.Configuration.RedDotMode = True Then
             App.Configuration.RedDotMode = False
         Else
@@ -563,7 +563,7 @@ Public Class FrmMain
     ''' timer is enabled. This tick is the only place in the form that sets mSystemPaused to
     ''' True.
     ''' </summary>
-    Private Sub SetSTMToBypass_Click(sender As Object, e As EventArgs) Handles tmrPauseSystem.Tick
+    Private Sub tmrPauseSystem_Tick(sender As Object, e As EventArgs) Handles tmrPauseSystem.Tick
         'Turn off the tmrPauseSystem timer
         tmrPauseSystem.Enabled = False
 
@@ -1024,7 +1024,7 @@ Public Class FrmMain
             If InvokeRequired Then
                 BeginInvoke(New LLRPControl.TagObservedDelegate(AddressOf llrpCtrl_TagsObserved), sender, tags)
             Else
-                Dim tempTagCopy As Tag128Shipping = Nothing     'Used to send to server
+                Dim shippingTag As Tag128Shipping = Nothing     'Used to send to server
                 ' Reads are discarded until Core has accepted the station. The reader alone is
                 ' not enough for tags to be handled.
                 If tags.Count > 0 And mCoreIsAuthenticated Then
@@ -1058,7 +1058,7 @@ Public Class FrmMain
                         StepLogger = 1
                         If tagStatus = TagManager.TagStatus.NowTracked Then
                             'Convert tag to a shipping tag
-                            tempTagCopy = Tag128Shipping.TryConvertTagHexToTag128Shipping(ta.EPCTag.GetHexStringFull)
+                            shippingTag = Tag128Shipping.TryConvertTagHexToTag128Shipping(ta.EPCTag.GetHexStringFull)
                             StepLogger = 2
 
                             Dim isAssetTag As Boolean = False
@@ -1066,10 +1066,10 @@ Public Class FrmMain
 
                             ' Type "U" and any type other than "V" leave isAssetTag False, and
                             ' the tag then gets no further handling.
-                            If tempTagCopy.TagType <> "U" Then
-                                If tempTagCopy.TagType = "V" Then
+                            If shippingTag.TagType <> "U" Then
+                                If shippingTag.TagType = "V" Then
                                     'Asset tag
-                                    lastTagSeen = CStr(tempTagCopy.SeqId)
+                                    lastTagSeen = CStr(shippingTag.SeqId)
                                     isAssetTag = True
                                 End If
                                 StepLogger = 3
@@ -1078,23 +1078,23 @@ Public Class FrmMain
                             'Only save info that is new to display
                             If isAssetTag Then
                                 Dim obsResponse As ScanObservationResponseP2 = Nothing
-                                Dim mobjDG As New Observation(Now, tempTagCopy.GetHexStringFull(), App.Configuration.StationName,
-                                                              ta.Antenna, Observation.ObservationType.Asset, CurrentAntennaUserId, 0, ta.RSSI.ToString)
+                                Dim scanObservation As New Observation(Now, shippingTag.GetHexStringFull(), App.Configuration.StationName,
+                                                                       ta.Antenna, Observation.ObservationType.Asset, CurrentAntennaUserId, 0, ta.RSSI.ToString)
 
-                                AppLogger.LogMsg(LogLevel.Debug, "ASSET = ", tempTagCopy.GetHexStringFull(), tempTagCopy.TagType, tempTagCopy.SeqId)
+                                AppLogger.LogMsg(LogLevel.Debug, "ASSET = ", shippingTag.GetHexStringFull(), shippingTag.TagType, shippingTag.SeqId)
 
                                 StepLogger = 4
 
                                 'Ensures system is ready to start a new run
                                 If mRunNum = "" Then
                                     'Add the tag to the display
-                                    dgvRunItems.Rows.Insert(0, New Object() {tempTagCopy.SeqId, tempTagCopy.TagType})
+                                    dgvRunItems.Rows.Insert(0, New Object() {shippingTag.SeqId, shippingTag.TagType})
                                     dgvScrollBar.Maximum = dgvRunItems.RowCount + 3
                                     SetSTMToBypass("You Must Start a New Run")
                                 Else
                                     Dim allRowsTagged As Boolean = True
-                                    For Each RowCont As DataGridViewRow In dgvRunItems.Rows
-                                        If RowCont.Tag <> "Tags" Then
+                                    For Each row As DataGridViewRow In dgvRunItems.Rows
+                                        If row.Tag <> "Tags" Then
                                             allRowsTagged = False
                                             Exit For
                                         End If
@@ -1103,7 +1103,7 @@ Public Class FrmMain
                                     'Ensures that the first tag scanned will always be put into the system
                                     If dgvRunItems.Rows.Count = 0 Or allRowsTagged Then
                                         'Log scan observation with core, if false - exit
-                                        If Not mCoreClient.LogScanObservationShipping(mobjDG, mRunNum, CChar(If(App.Configuration.RedDotMode, "Y", "N")), "X"c, obsResponse) Then
+                                        If Not mCoreClient.LogScanObservationShipping(scanObservation, mRunNum, If(App.Configuration.RedDotMode, "Y"c, "N"c), "X"c, obsResponse) Then
                                             SetSTMToBypass("You Have Tried To Add Too Many Tags.")
                                             Exit Sub
                                         End If
@@ -1129,7 +1129,7 @@ Public Class FrmMain
                                     ' Same call as above but with ControlChars.NullChar
                                     ' instead of "X"c. RedDotMode is sent as "Y" or "N", and
                                     ' obsResponse is refilled.
-                                    If mCoreClient.LogScanObservationShipping(mobjDG, mRunNum, CChar(If(App.Configuration.RedDotMode, "Y", "N")), ControlChars.NullChar, obsResponse) Then
+                                    If mCoreClient.LogScanObservationShipping(scanObservation, mRunNum, If(App.Configuration.RedDotMode, "Y"c, "N"c), ControlChars.NullChar, obsResponse) Then
                                         If obsResponse IsNot Nothing Then
                                             StepLogger = 5
 
@@ -1145,7 +1145,7 @@ Public Class FrmMain
                                                     ' Rows marked "Tags" (Red Dot rows) are never
                                                     ' matched as expected items. Matching compares the
                                                     ' SeqId text with column 0.
-                                                    If tempTagCopy.SeqId.ToString() = r.Cells(0).Value And r.Tag <> "Tags" Then
+                                                    If shippingTag.SeqId.ToString() = r.Cells(0).Value And r.Tag <> "Tags" Then
                                                         foundRow = True
                                                         ' rowIndex moves in step with the For Each, so
                                                         ' Rows(rowIndex) is r. Cell 3 is the Loading Point
@@ -1195,7 +1195,7 @@ Public Class FrmMain
                                                 StepLogger = 6
                                                 'A different loading point than the last scanned item
                                                 If foundRow And loadingPoint <> "" And mLastLoadingPoint <> "" AndAlso (loadingPoint <> mLastLoadingPoint And Not App.Configuration.RedDotMode) Then
-                                                    Dim previousLoadingPoint As Object = mLastLoadingPoint
+                                                    Dim previousLoadingPoint As String = mLastLoadingPoint
                                                     If mG400_IOCtrl IsNot Nothing AndAlso mG400_IOCtrl.IsRunning Then
                                                         mG400_IOCtrl.SetSLAmber(False)
                                                         mG400_IOCtrl.SetSLRed(False)
@@ -1238,7 +1238,7 @@ Public Class FrmMain
                                                     End If
                                                 ElseIf Not foundRow Then
                                                     'The tag is not part of this run
-                                                    Dim bypassMessage As String = "Tag " & tempTagCopy.SeqId.ToString() & " is not part of this run."
+                                                    Dim bypassMessage As String = "Tag " & shippingTag.SeqId.ToString() & " is not part of this run."
                                                     ' Each part is added only when present. An example
                                                     ' result is "Tag 123 is not part of this run. SKU:
                                                     ' A1. Drop: 4."
@@ -1269,14 +1269,14 @@ Public Class FrmMain
                                                 For Each r As DataGridViewRow In dgvRunItems.Rows
                                                     ' Only earlier Red Dot rows are compared, so each
                                                     ' SeqId gets at most one red row.
-                                                    If tempTagCopy.SeqId.ToString() = r.Cells(0).Value And r.Tag = "Tags" Then
+                                                    If shippingTag.SeqId.ToString() = r.Cells(0).Value And r.Tag = "Tags" Then
                                                         alreadyListed = True
                                                         Exit For
                                                     End If
                                                 Next
 
                                                 If Not alreadyListed Then
-                                                    dgvRunItems.Rows.Insert(0, New Object() {tempTagCopy.SeqId, obsResponse.SKU, obsResponse.TruckNum,
+                                                    dgvRunItems.Rows.Insert(0, New Object() {shippingTag.SeqId, obsResponse.SKU, obsResponse.TruckNum,
                                                                             obsResponse.DropNum, obsResponse.CurrentTime.ToLongTimeString()})
                                                     dgvRunItems.Rows(0).DefaultCellStyle.BackColor = Color.Red
                                                     ' The "Tags" marker excludes this row from matching
