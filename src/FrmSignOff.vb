@@ -20,7 +20,7 @@ Public Class FrmSignOff
     ''' Set when a read starts and cleared once an ID has been checked or the read gave none, so
     ''' DataReceived events in between are ignored.
     ''' </summary>
-    Dim goFaster As Boolean = False
+    Dim readInProgress As Boolean = False
     Private Sub sp_DataReceivedEventHandler(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
 
         Dim block As String = ""
@@ -32,8 +32,8 @@ Public Class FrmSignOff
         Else
             Dim strBuffer As String = ""
             Try
-                If goFaster = False Then
-                    goFaster = True
+                If readInProgress = False Then
+                    readInProgress = True
                     If RC522.IsOpen Then
 
                         'Loop until no more data is left in the RFID reader.
@@ -47,12 +47,11 @@ Public Class FrmSignOff
                             ' Uppercase hex, two characters per byte. For example, bytes 0x41 0x42
                             ' give "4142".
                             strBuffer = ByteArrayToString(comBuffer)
-                            Dim i As Integer = 0
                             ' Turns each hex pair back into one character, so "41" becomes 'A'.
                             ' Text builds up in block across loop passes.
-                            For i = 0 To strBuffer.Length - 1 Step 2
-                                Dim a As String = strBuffer.Substring(i, 2)
-                                block = block & Convert.ToChar(Convert.ToUInt32(a, 16)).ToString()
+                            For i As Integer = 0 To strBuffer.Length - 1 Step 2
+                                Dim hexPair As String = strBuffer.Substring(i, 2)
+                                block = block & Convert.ToChar(Convert.ToUInt32(hexPair, 16)).ToString()
                             Next
                             For Each substr In block.Split(vbCrLf)
                                 ' Keeps from START up to, but not including, END. For example,
@@ -72,14 +71,14 @@ Public Class FrmSignOff
                         'Set the text box to the current reading from the reader.
                         txtID.Text = Regex.Replace(block, "[^0-9]", "")
                         ' A reading with no digits starts no check, so the next scan is let in here.
-                        If txtID.Text = "" Then goFaster = False
+                        If txtID.Text = "" Then readInProgress = False
 
                     End If
 
                 End If
             Catch ex As Exception
                 AppLogger.LogMsg(LogLevel.Error, "FrmSignOff - bracelet read failed", ex)
-                goFaster = False
+                readInProgress = False
             End Try
         End If
     End Sub
@@ -148,7 +147,7 @@ Public Class FrmSignOff
             Next
             If correctID = True Then
                 DialogResult = Windows.Forms.DialogResult.OK
-                goFaster = False
+                readInProgress = False
                 Me.Close()
             Else
                 If passType = "Prod" Then
@@ -158,12 +157,12 @@ Public Class FrmSignOff
                 End If
                 ' Clearing the text and the flag lets the next scan be read.
                 txtID.Text = ""
-                goFaster = False
+                readInProgress = False
             End If
         Catch ex As Exception
             BigMessageBox.Show("There was an error in the user ID block! Please contact your system administrator!", "Incorrect user Bracelet!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
             txtID.Text = ""
-            goFaster = False
+            readInProgress = False
             AppLogger.LogMsg(LogLevel.developer, "KEEP AN EYE ON THIS!", ex)
         End Try
     End Sub
