@@ -45,7 +45,7 @@ Partial Public Class FrmOptions
 
         mValidator.AddNotBlank(txtCoreEndpointName, App.Configuration.CoreEndPointName)
         mValidator.AddNotBlank(txtStationName, App.Configuration.StationName)
-        mValidator.AddNotBlank(txtCOMPort, App.Configuration.COMPort)   'Added DL-2229
+        mValidator.AddNotBlank(txtCOMPort, App.Configuration.COMPort)
         ' The rescan reset timer accepts whole numbers from 1 to 99999. The pause timer accepts 0
         ' to 30.
         mValidator.AddInteger(txtRescanResetTimer, App.Configuration.RescanResetTmr, 1, 99999, False, False)
